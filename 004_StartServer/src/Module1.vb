@@ -1,0 +1,11 @@
+Option Strict On
+Option Explicit On
+
+Imports System.Diagnostics
+
+Module Module1
+    Sub Main()
+        ' Returns without waiting; a missing script throws and ends the launcher.
+        Process.Start("c:\program files\mNewsCenter\Startserver.cmd")
+    End Sub
+End Module

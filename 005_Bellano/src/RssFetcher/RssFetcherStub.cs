@@ -1,0 +1,9 @@
+namespace RssFetcher
+{
+	public class RssFetcherStub
+	{
+		public RssFetcherStub()
+		{
+		}
+	}
+}
