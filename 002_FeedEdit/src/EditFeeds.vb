@@ -128,7 +128,7 @@ Public Class EditFeeds
         End If
         ' Show the Edit form
         Dim editform As New EditFeed
-        editform.EditMe(lstFeeds.SelectedItems(0).Text, lstFeeds.SelectedItems(0).SubItems(2).Text, lstFeeds.SelectedItems(0).SubItems(1).Text, txtServer.Text, txtPath.Text, lstFeeds.SelectedItems(0).SubItems(3).Text)
+        editform.EditInfo(lstFeeds.SelectedItems(0).Text, lstFeeds.SelectedItems(0).SubItems(2).Text, lstFeeds.SelectedItems(0).SubItems(1).Text, txtServer.Text, txtPath.Text, lstFeeds.SelectedItems(0).SubItems(3).Text)
         ' Delete the old version of the feed
         Dim objDelete As New CreateRSS.RSScreater
         ' The old version is deleted by title, after the edit form has returned.
