@@ -15,8 +15,8 @@ Public Class EditFeeds
 
     Private Sub EditFeeds_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the path 
-        '       *DEFAULT TO PROGRAM FILES *
-        txtPath.Text = "c:\program files\mnewscenter\menu.xml"
+        '       *DEFAULT TO THE INSTALL FOLDER, THE WORKING FOLDER *
+        txtPath.Text = Environment.CurrentDirectory & "\menu.xml"
         'Load Feeds
         Openmenuxml()
         'Load Settings

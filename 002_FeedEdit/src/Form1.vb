@@ -253,14 +253,14 @@ Public Class Form1
         Dim mycreate As New CreateRSS.RSScreater
         ' Always sends the first row's title and link, together with TextBox1, whichever row was
         ' edited.
-        mycreate.AppendNewFeed(txtname1.Text, txtlink1.Text, TextBox1.Text, "c:\inetpub\wwwroot\rss\menu.xml", "localhost", "Blog")
+        mycreate.AppendNewFeed(txtname1.Text, txtlink1.Text, TextBox1.Text, Environment.CurrentDirectory & "\menu.xml", "localhost", "Blog")
 
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim mycreate As New CreateRSS.RSScreater
         ' Removes the entry named by the first row's title only.
-        mycreate.DeleteFeed(txtname1.Text, "c:\inetpub\wwwroot\rss\menu.xml")
+        mycreate.DeleteFeed(txtname1.Text, Environment.CurrentDirectory & "\menu.xml")
 
     End Sub
 End Class
