@@ -48,7 +48,7 @@ namespace Rss {
                 System.Xml.XmlDocument xd = new System.Xml.XmlDocument();
                 // The path is mapped from the site root, so the check reads the local rss folder,
                 // not the feed URL fetched later over HTTP.
-                xd.Load(Server.MapPath("\\rss\\menu.xml"));
+                xd.Load(Server.MapPath("/rss/menu.xml"));
             } catch(Exception ex) {
                 // Server.Transfer ends the current request, so the redirect in Page_Load is never
                 // reached after a failed check.

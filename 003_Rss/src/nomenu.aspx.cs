@@ -28,8 +28,8 @@ namespace Rss {
         
         private void Page_Load(object sender, System.EventArgs e) {
             if ((Strings.StrComp(Request.QueryString["mode"], "create", CompareMethod.Binary) == 0)) {
-                FileInfo x = new FileInfo(Server.MapPath("\\rss\\defmenu.xml"));
-                x.CopyTo(Server.MapPath("\\rss\\menu.xml"));
+                FileInfo x = new FileInfo(Server.MapPath("/rss/defmenu.xml"));
+                x.CopyTo(Server.MapPath("/rss/menu.xml"));
                 Response.Redirect("default.aspx");
             }
         }

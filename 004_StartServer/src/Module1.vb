@@ -6,6 +6,6 @@ Imports System.Diagnostics
 Module Module1
     Sub Main()
         ' Returns without waiting; a missing script throws and ends the launcher.
-        Process.Start("c:\program files\mNewsCenter\Startserver.cmd")
+        Process.Start(Environment.CurrentDirectory & "\Startserver.cmd")
     End Sub
 End Module
