@@ -183,16 +183,16 @@ namespace Rss {
             // beside the page hosting this control, not beside the control file.
             xdocFeeds.Load(Server.MapPath("")+"\\feeds.xml");
 
-            // Selects a root element named "feeds"; if absent, SelectSingleNode returns null and
-            // the next line throws NullReferenceException.
-            XmlNode xnodeFeeds = xdocFeeds.SelectSingleNode("feeds");
-            XmlNodeList xnlistFeeds = xnodeFeeds.SelectNodes("feed");
+            // Selects the root element "Feeds", as FeedEdit writes it; if absent, SelectSingleNode
+            // returns null and the next line throws NullReferenceException.
+            XmlNode xnodeFeeds = xdocFeeds.SelectSingleNode("Feeds");
+            XmlNodeList xnlistFeeds = xnodeFeeds.SelectNodes("Feed");
 
-            // Needs at least one feed element with at least one attribute; the attribute's
+            // Needs at least one Feed element with at least one attribute; the attribute's
             // position, not its name, decides which value is shown.
             Label1.Text = xnlistFeeds[0].Attributes[0].Value;
 
-            // With fewer than two feed elements the indexer returns null and this line throws, so
+            // With fewer than two Feed elements the indexer returns null and this line throws, so
             // feeds.xml must list at least two feeds.
             Label2.Text = xnlistFeeds[1].Attributes[0].Value;
         }

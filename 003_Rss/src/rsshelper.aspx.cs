@@ -23,8 +23,8 @@ namespace Rss {
             System.Xml.XmlNode treenode;
             System.Xml.XmlDocument myXmlDocument = new System.Xml.XmlDocument();
             myXmlDocument.Load((Server.MapPath("") + "\\feeds.xml"));
-            treenode = myXmlDocument.SelectSingleNode("feeds");
-            System.Xml.XmlNodeList feednodes = treenode.SelectNodes("feed");
+            treenode = myXmlDocument.SelectSingleNode("Feeds");
+            System.Xml.XmlNodeList feednodes = treenode.SelectNodes("Feed");
         }
         
         private void Page_Init(object sender, System.EventArgs e) {
