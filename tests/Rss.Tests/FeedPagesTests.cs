@@ -55,7 +55,7 @@ namespace Rss.Tests
         public void MenuFeedListsTheMenusFeeds()
         {
             Site.SetMenu(true);
-            var body = Site.Get("rsspage.aspx?feed=http://localhost:39990/rss/menu.xml").Body;
+            var body = Site.Get(Site.Get("menu.aspx").Location).Body;
             Assert.Contains("<a href=\"http://localhost:39990/rss/rsspage.aspx?feed=http://spaces.msn.com/members/sampleuser/feed.rss\">Sample Blog</a>", body);
             Assert.Contains("The Windows Media Center Show", body);
         }
