@@ -50,6 +50,12 @@ Public Class EditFeedsTests
         Return form
     End Function
 
+    ' The default list with a third feed appended, so that a feed has neighbours on both sides.
+    Private Function OpenWithThirdFeed() As EditFeeds
+        Call New CreateRSS.RSScreater().AppendNewFeed("Third", "http://c/", "C", Path.Combine(Folder, "defmenu.xml"), "localhost:39990", "Cat")
+        Return Open()
+    End Function
+
     Private Shared Function List(ByVal form As EditFeeds) As ListView
         Return Find(Of ListView)(form, "lstFeeds")
     End Function
@@ -64,7 +70,6 @@ Public Class EditFeedsTests
 
     <Fact>
     Public Sub OpensMenuWithFeedsCategoriesAndSettings()
-        Call New CreateRSS.RSScreater().CreateNew(Menu, "srv")
         Dim doc As New XmlDocument
         doc.Load(Path.Combine(Folder, "defmenu.xml"))
         Dim item = doc.SelectSingleNode("RSS/channel/item")
@@ -174,8 +179,7 @@ Public Class EditFeedsTests
 
     <Fact>
     Public Sub EditSavePutsTheChangedFeedBackInItsPlace()
-        Call New CreateRSS.RSScreater().AppendNewFeed("Third", "http://c/", "C", Path.Combine(Folder, "defmenu.xml"), "localhost:39990", "Cat")
-        Dim form = Open()
+        Dim form = OpenWithThirdFeed()
         Dim filled As String = Nothing
         Using dialogs As New Dialogs(
             Sub(f)
@@ -193,8 +197,7 @@ Public Class EditFeedsTests
 
     <Fact>
     Public Sub EditByDoubleClickThenCancelLeavesTheFeedAsItWas()
-        Call New CreateRSS.RSScreater().AppendNewFeed("Third", "http://c/", "C", Path.Combine(Folder, "defmenu.xml"), "localhost:39990", "Cat")
-        Dim form = Open()
+        Dim form = OpenWithThirdFeed()
         Dim before = Rows(form)
         Using dialogs As New Dialogs(Sub(f) Click(f, "cmdCancel"))
             List(form).Items(1).Selected = True
@@ -235,8 +238,7 @@ Public Class EditFeedsTests
 
     <Fact>
     Public Sub UpAndDownMoveOnePlaceAndKeepTheSelection()
-        Call New CreateRSS.RSScreater().AppendNewFeed("Third", "http://c/", "C", Path.Combine(Folder, "defmenu.xml"), "localhost:39990", "Cat")
-        Dim form = Open()
+        Dim form = OpenWithThirdFeed()
         List(form).Items(2).Selected = True
         Click(form, "Button1")
         Assert.Equal({"The Windows Media Center Show", "Third", "Sample Blog"}, MenuTitles())
