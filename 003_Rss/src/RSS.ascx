@@ -1,7 +1,7 @@
 <%@ Control Language="C#" AutoEventWireup="false" Inherits="Rss.RSS" %>
 <%@ Register TagPrefix="bel" Namespace="Bellano.RssFetcher" Assembly="Bellano" %>
 <bel:RSSFetcherControl id="RssFetcherControl1" runat="server" RssFetchInterval="5">
-<HeaderTemplate><h1><a href="<%# Container.Link %>"><%# Container.Title %></a></h1><p><%# Container.Description %></p></HeaderTemplate>
-<ItemTemplate><h2><a href="<%# Container.Link %>"><%# Container.Title %></a></h2><div><%# Container.Description %></div><p><%# Container.PubDate %></p><%# Container.Enc %></ItemTemplate>
+<HeaderTemplate><h1><a href="<%# HttpUtility.HtmlEncode(Container.Link) %>"><%# HttpUtility.HtmlEncode(Container.Title) %></a></h1><p><%# Container.Description %></p></HeaderTemplate>
+<ItemTemplate><h2><a href="<%# HttpUtility.HtmlEncode(Container.Link) %>"><%# HttpUtility.HtmlEncode(Container.Title) %></a></h2><div><%# Container.Description %></div><p><%# HttpUtility.HtmlEncode(Container.PubDate) %></p><%# Container.Enc %></ItemTemplate>
 <FooterTemplate><p>Fetched <%# Container.LastFetchTime %></p></FooterTemplate>
 </bel:RSSFetcherControl>

@@ -45,7 +45,7 @@ namespace Rss {
             catch (Exception thex) {
                 ProjectData.SetProjectError(thex);
                 Exception ex = thex;
-                Response.Redirect(("error.aspx?msg=There is a error with the sites RSS feed:" + (URL + (Environment.NewLine + "Please press Back"))));
+                Response.Redirect(("error.aspx?msg=" + HttpUtility.UrlEncode(("There is a error with the sites RSS feed:" + (URL + (Environment.NewLine + "Please press Back"))))));
                 ProjectData.ClearProjectError();
             }
         }

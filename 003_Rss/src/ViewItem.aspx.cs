@@ -91,6 +91,9 @@ namespace Rss {
                 Response.Redirect(("rsspage.aspx?" + x));
             }
             else {
+                if (((new Uri(feed).Scheme != Uri.UriSchemeHttp) && (new Uri(feed).Scheme != Uri.UriSchemeHttps))) {
+                    throw new ArgumentException(("Only http and https feeds can be read: " + feed));
+                }
                 System.Xml.XmlDocument x = new System.Xml.XmlDocument();
                 x.XmlResolver = null;
                 x.Load(feed);
@@ -103,7 +106,7 @@ namespace Rss {
                         System.Xml.XmlNode child;
                         child = ((System.Xml.XmlNode)(children.Current));
                         if ((Strings.StrComp(child.Name, "content:encoded", CompareMethod.Binary) == 0)) {
-                            lOutput.Text = child.InnerText;
+                            lOutput.Text = HttpUtility.HtmlEncode(child.InnerText);
                             break;
                         }
                     }
@@ -114,9 +117,9 @@ namespace Rss {
                     }
                 }
                 if ((Strings.StrComp(lOutput.Text, "", CompareMethod.Binary) == 0)) {
-                    lOutput.Text = n.SelectSingleNode("description").InnerText;
+                    lOutput.Text = HttpUtility.HtmlEncode(n.SelectSingleNode("description")?.InnerText);
                 }
-                lTitle.Text = n.SelectSingleNode("title").InnerXml;
+                lTitle.Text = HttpUtility.HtmlEncode(n.SelectSingleNode("title").InnerText);
                 ltButton.Text = (("<BR><span class=button1 id=\"" + (HttpUtility.HtmlAttributeEncode(item) + "\" MCFocusable=\'true\'>View Page in IE</span>")));
                 try {
                     string ext = Strings.Mid(n.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml, (Strings.Len(n.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml) - 3));
@@ -146,9 +149,7 @@ namespace Rss {
                                             lbButton2.Text = ("<BR><span class=button1 id=\"VID" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Video</span>"));
                                         }
                                         else {
-                                            if ((Strings.StrComp(j, "else", CompareMethod.Binary) == 0)) {
-                                                lbButton2.Text = "<BR>Unknown Enclosure";
-                                            }
+                                            lbButton2.Text = "<BR>Unknown Enclosure";
                                         }
                                     }
                                 }

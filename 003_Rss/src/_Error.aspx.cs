@@ -43,8 +43,8 @@ namespace Rss {
             // GetLastError is null when this page is reached by redirect rather than transfer, and
             // the resulting exception selects the fallback text.
             try {
-                // Only the exception message is shown, never its stack trace.
-                lbldetail.Text = Server.GetLastError().Message.ToString();
+                // Only the exception message is shown, HTML-encoded, never its stack trace.
+                lbldetail.Text = HttpUtility.HtmlEncode(Server.GetLastError().Message.ToString());
             }
             catch {
                 lbldetail.Text = "Please press Back";

@@ -54,7 +54,7 @@ namespace Rss {
         
         private void Page_Load(object sender, System.EventArgs e) {
             if ((Strings.StrComp(Request.QueryString["mode"], "mobile", CompareMethod.Binary) == 0)) {
-                Response.Redirect(("mobilerss.aspx?feed=" + Request.QueryString["feed"]));
+                Response.Redirect(("mobilerss.aspx?feed=" + HttpUtility.UrlEncode(Request.QueryString["feed"])));
             }
             else {
                 string feed = Request.QueryString["feed"];

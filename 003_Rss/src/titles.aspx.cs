@@ -38,6 +38,9 @@ namespace Rss {
         
         private void Page_Load(object sender, System.EventArgs e) {
             string feed = Request.QueryString["feed"];
+            if (((new Uri(feed).Scheme != Uri.UriSchemeHttp) && (new Uri(feed).Scheme != Uri.UriSchemeHttps))) {
+                throw new ArgumentException(("Only http and https feeds can be read: " + feed));
+            }
             System.Xml.XmlDocument myXmlDocument = new System.Xml.XmlDocument();
             myXmlDocument.XmlResolver = null;
             myXmlDocument.Load(feed);

@@ -2,6 +2,11 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Net;
+using System.Reflection;
+using System.Text.RegularExpressions;
+using System.Threading;
+using System.Web;
+using Bellano.RssFetcher;
 using Xunit;
 
 namespace Rss.Tests
@@ -39,7 +44,8 @@ namespace Rss.Tests
         [Fact]
         public void RssPageShowsTheFeedAndItsFirstThreeItems()
         {
-            var feed = Feed(Item(1, "<pubDate>Mon, 01 Jan 2024 10:00:00 GMT</pubDate>") + Item(2) + Item(3) + Item(4));
+            var feed = Feed(Item(1, "<pubDate>Mon, 01 Jan 2024 10:00:00 GMT</pubDate>") + "<item><title>Title 2</title><link>http://example.org/2?a=1&amp;b=2</link></item>"
+                + "<item><title>Title 3</title><link>http://example.org/3</link><description>&lt;b&gt;bold&lt;/b&gt;</description></item>" + Item(4));
             var body = Site.Get("rsspage.aspx?feed=" + feed).Body;
             Assert.Contains("<a href=\"http://example.org/home\">Test Feed</a>", body);
             Assert.Contains("About the test feed", body);
@@ -47,7 +53,11 @@ namespace Rss.Tests
             Assert.Contains(">Read</span><BR>Text 1", body);
             Assert.Contains("Mon, 01 Jan 2024 10:00:00 GMT", body);
             Assert.Contains("Title 3", body);
+            Assert.Contains(">Read</span><BR>&lt;b&gt;bold&lt;/b&gt;</div>", body);
             Assert.DoesNotContain("Title 4", body);
+            var read = HttpUtility.ParseQueryString(HttpUtility.HtmlDecode(Regex.Matches(body, "id='viewitem.aspx(\\?[^']*)'")[1].Groups[1].Value));
+            Assert.Equal("http://example.org/2?a=1&b=2", read["item"]);
+            Assert.Equal(feed, read["feed"]);
             Assert.Matches(@"Fetched \S+ \d\d:\d\d", body);
         }
 
@@ -64,7 +74,8 @@ namespace Rss.Tests
         public void AFeedThatCannotBeFetchedOrParsedEndsOnTheFeedError()
         {
             var unparsable = Site.Url + Write(".xml", "<html><body>no channel</body></html>");
-            foreach (var feed in new[] { Site.Url + "test-missing.xml", unparsable })
+            var local = "file://" + Path.Combine(Site.Folder, Path.GetFileName(Feed(Item(1))));
+            foreach (var feed in new[] { Site.Url + "test-missing.xml", unparsable, local })
             {
                 var response = Site.Get("rsspage.aspx?feed=" + feed);
                 Assert.Equal("/rss/error.aspx?aspxerrorpath=/rss/rsspage.aspx", response.Location);
@@ -74,9 +85,11 @@ namespace Rss.Tests
         [Fact]
         public void MobileModeRedirectsAndMobilePageShowsTheFeed()
         {
-            var feed = Feed(Item(1));
-            Assert.Equal("mobilerss.aspx?feed=" + feed, Site.Get("rsspage.aspx?mode=mobile&feed=" + feed).Location);
-            var body = Site.Get("mobilerss.aspx?feed=" + feed).Body;
+            var feed = Feed(Item(1)) + "?x=1&y=2";
+            var location = Site.Get("rsspage.aspx?mode=mobile&feed=" + Uri.EscapeDataString(feed)).Location;
+            Assert.EndsWith("mobilerss.aspx", location.Substring(0, location.IndexOf('?')));
+            Assert.Equal(feed, HttpUtility.ParseQueryString(location.Substring(location.IndexOf('?')))["feed"]);
+            var body = Site.Get("mobilerss.aspx?feed=" + Uri.EscapeDataString(feed)).Body;
             Assert.Contains("Test Feed", body);
             Assert.Contains("Title 1", body);
         }
@@ -98,10 +111,11 @@ namespace Rss.Tests
         {
             var feed = Feed(Item(1, "<content:encoded>Full &lt;b&gt;story&lt;/b&gt;</content:encoded><enclosure url=\"http://example.org/a.mp3\" length=\"1\" type=\"audio/mpeg\"/>")
                 + Item(2, "<enclosure url=\"http://example.org/b.wmv\" length=\"1\" type=\"video/x-ms-wmv\"/>")
-                + "<item><title>Quoted</title><link>http://example.org/it's</link><description>Quote text</description><enclosure url=\"http://example.org/c.WMA\" length=\"1\" type=\"audio/x-ms-wma\"/></item>");
+                + "<item><title>Quoted</title><link>http://example.org/it's</link><description>Quote text</description><enclosure url=\"http://example.org/c.WMA\" length=\"1\" type=\"audio/x-ms-wma\"/></item>"
+                + "<item><title>No &lt;i&gt;text&lt;/i&gt;</title><link>http://example.org/4</link></item>");
             var first = Site.Get("ViewItem.aspx?feed=" + feed + "&item=http://example.org/1").Body;
             Assert.Contains("Title 1", first);
-            Assert.Contains("Full <b>story</b>", first);
+            Assert.Contains("Full &lt;b&gt;story&lt;/b&gt;", first);
             Assert.DoesNotContain("Text 1", first);
             Assert.Contains("id=\"http://example.org/1\" MCFocusable='true'>View Page in IE", first);
             Assert.Contains("id=\"AUDhttp://example.org/a.mp3\" MCFocusable='true'>Play Podcast", first);
@@ -111,6 +125,11 @@ namespace Rss.Tests
             var quoted = Site.Get("ViewItem.aspx?feed=" + feed + "&item=" + Uri.EscapeDataString("http://example.org/it's")).Body;
             Assert.Contains("Quote text", quoted);
             Assert.Contains("Play Podcast", quoted);
+            var untold = Site.Get("ViewItem.aspx?feed=" + feed + "&item=http://example.org/4");
+            Assert.Equal(HttpStatusCode.OK, untold.Status);
+            Assert.Contains("<h1>No &lt;i&gt;text&lt;/i&gt;</h1>", untold.Body);
+            var local = Path.Combine(Site.Folder, Path.GetFileName(feed));
+            Assert.Equal("/rss/error.aspx?aspxerrorpath=/rss/ViewItem.aspx", Site.Get("ViewItem.aspx?feed=" + local + "&item=http://example.org/1").Location);
         }
 
         [Fact]
@@ -123,9 +142,35 @@ namespace Rss.Tests
         [Fact]
         public void TitlesLoadsTheFeedAndRendersThePage()
         {
-            var response = Site.Get("titles.aspx?feed=" + Feed(Item(1)));
+            var feed = Feed(Item(1));
+            var response = Site.Get("titles.aspx?feed=" + feed);
             Assert.Equal(HttpStatusCode.OK, response.Status);
             Assert.Contains("<title>Titles</title>", response.Body);
+            var local = Path.Combine(Site.Folder, Path.GetFileName(feed));
+            Assert.Equal("/rss/error.aspx?aspxerrorpath=/rss/titles.aspx", Site.Get("titles.aspx?feed=" + local).Location);
+        }
+
+        [Fact]
+        public void TheFetcherRefreshesAgainAfterATimedFetchFails()
+        {
+            var feed = Feed(Item(1));
+            var file = Path.Combine(Site.Folder, Path.GetFileName(feed));
+            var text = File.ReadAllText(file);
+            var fetcher = new RSSFethcerFeed(feed, 2);
+            var timer = (System.Timers.Timer)typeof(RSSFethcerFeed).GetField("_timer", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(fetcher);
+            try
+            {
+                File.Delete(file);
+                timer.Interval = 200;
+                Thread.Sleep(1000);
+                File.WriteAllText(file, text.Replace("Test Feed", "Changed Feed"));
+                for (var tries = 0; tries < 50 && fetcher.RssFeed.title != "Changed Feed"; tries++) Thread.Sleep(100);
+                Assert.Equal("Changed Feed", fetcher.RssFeed.title);
+            }
+            finally
+            {
+                timer.Stop();
+            }
         }
 
         [Fact]

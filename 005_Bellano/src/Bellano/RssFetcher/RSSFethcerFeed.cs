@@ -61,6 +61,8 @@ namespace Bellano.RssFetcher
             try
             {
                 WebRequest web_request = WebRequest.Create(this._rss_url);
+                if (!(web_request is HttpWebRequest))
+                    throw new Exception("Only http and https feeds can be fetched.");
                 using (WebResponse web_response = web_request.GetResponse())
                 {
                     Stream input = web_response.GetResponseStream();
@@ -69,6 +71,7 @@ namespace Bellano.RssFetcher
             }
             catch (Exception ex)
             {
+                if (e != null) this._timer.Start();
                 throw new Exception("Failed to fetch rss from url '" + this._rss_url + "'.", ex);
             }
             try
@@ -78,7 +81,7 @@ namespace Bellano.RssFetcher
                 this._rss_feed.link = channel.SelectSingleNode("*[name()='link']").InnerText;
                 string desc = channel.SelectSingleNode("*[name()='description']").InnerText;
 
-                this._rss_feed.description = desc;
+                this._rss_feed.description = HttpUtility.HtmlEncode(desc);
                 this._rss_feed.last_fetch = System.DateTime.Now;
                 this._rss_feed.items = new System.Collections.ArrayList() ;
                 XmlNodeList items = xdoc.SelectNodes("//*[name()='item']");
@@ -116,8 +119,8 @@ namespace Bellano.RssFetcher
                             item_struct.enc = "";
                         }
 
-                        string desc_plain = item.SelectSingleNode("*[name()='description']").InnerText;
-                        string desc_tempa = item.SelectSingleNode("*[name()='description']").InnerText;
+                        string desc_plain = item.SelectSingleNode("*[name()='description']")?.InnerText ?? "";
+                        string desc_tempa = HttpUtility.HtmlEncode(desc_plain);
                         try
                         {
                             string pubdate = item.SelectSingleNode("*[name()='pubDate']").InnerText;
@@ -148,11 +151,11 @@ namespace Bellano.RssFetcher
                         }
 
                         desc_plain = System.Text.RegularExpressions.Regex.Replace(desc_plain, "<[^>]*>", "");
-                        string more = "<BR><span class='button1' id='viewitem.aspx?item="+ EncodeAttribute(item_struct.link.Replace("#", "[")) + "&feed="+ EncodeAttribute(_rss_url) + "' MCFocusable='true'  tabindex=0>Read</span><BR>";
+                        string more = "<BR><span class='button1' id='viewitem.aspx?item="+ EncodeAttribute(HttpUtility.UrlEncode(item_struct.link.Replace("#", "["))) + "&feed="+ EncodeAttribute(HttpUtility.UrlEncode(_rss_url)) + "' MCFocusable='true'  tabindex=0>Read</span><BR>";
                         item_struct.description = more + desc_tempa;
 
 
-                        item_struct.PlainDesc =  item_struct.link.Replace("#", "[") + "&feed=" + _rss_url;
+                        item_struct.PlainDesc =  HttpUtility.UrlEncode(item_struct.link.Replace("#", "[")) + "&feed=" + HttpUtility.UrlEncode(_rss_url);
                         _rss_feed.items.Add(item_struct);
                         b = b + 1;
                     }
@@ -161,6 +164,7 @@ namespace Bellano.RssFetcher
             }
             catch (Exception ex)
             {
+                if (e != null) this._timer.Start();
                 throw new Exception("Failed to parse rss from url '" + this._rss_url + "'.", ex);
             }
             this._timer.Start();
