@@ -129,8 +129,10 @@ Public Class RSScreater
             If listtitle.InnerText = Title Then 'found a match
                 Dim prevnode As XmlNode
                 prevnode = listfeed.PreviousSibling
+                ' The first item stays below the channel's own elements, and False is returned.
+                If prevnode Is Nothing OrElse prevnode.Name <> "item" Then Exit For
                 ' InsertBefore takes listfeed out of its current place first, so it swaps places
-                ' with the node just above it.
+                ' with the item just above it.
                 feedroot.InsertBefore(listfeed, prevnode) 'move up a node
                 done = True
                 Exit For 'were done here and clean up time
@@ -151,6 +153,8 @@ Public Class RSScreater
             If listtitle.InnerText = Title Then 'found a match
                 Dim previous As XmlNode
                 previous = listfeed.NextSibling
+                ' The last item stays last, and False is returned.
+                If previous Is Nothing OrElse previous.Name <> "item" Then Exit For
                 feedroot.InsertAfter(listfeed, previous) 'move down a node
                 done = True
                 Exit For 'were done here and clean up time

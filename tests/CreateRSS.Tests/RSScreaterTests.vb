@@ -59,5 +59,9 @@ Public Class RSScreaterTests
         Assert.Equal({"The Windows Media Center Show", "Third", "Sample Blog"}, Titles())
         Assert.True(x.MoveDown("The Windows Media Center Show", path))
         Assert.Equal({"Third", "The Windows Media Center Show", "Sample Blog"}, Titles())
+        Dim before = File.ReadAllText(path)
+        Assert.False(x.MoveFeedup("Third", path))
+        Assert.False(x.MoveDown("Sample Blog", path))
+        Assert.Equal(before, File.ReadAllText(path))
     End Sub
 End Class
