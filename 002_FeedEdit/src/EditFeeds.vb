@@ -45,11 +45,10 @@ Public Class EditFeeds
             xmlDoc.Load(txtPath.Text)
         Catch ex As Exception
             If MessageBox.Show("You have no feeds selected at the moment, would you like to create a default list?", "Feed Editor", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                ' The next line loads txtPath, so this copy only helps when the working
-                ' directory is the folder named in txtPath. CopyTo throws if menu.xml already
-                ' exists there.
+                ' The default list from the install folder is copied to the path in txtPath,
+                ' which the next line loads. CopyTo throws if a file already stands there.
                 Dim myFile As New System.IO.FileInfo(System.Environment.CurrentDirectory & "\defmenu.xml")
-                myFile.CopyTo(System.Environment.CurrentDirectory & "\menu.xml")
+                myFile.CopyTo(txtPath.Text)
                 xmlDoc.Load(txtPath.Text)
             Else
                 MessageBox.Show("You will be unable to use the system until you have a feed list", "Feed Edit", MessageBoxButtons.OK)

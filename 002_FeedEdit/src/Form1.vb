@@ -157,10 +157,10 @@ Public Class Form1
             xdoc.AppendChild(xroot)
             xdoc.Save(Environment.CurrentDirectory & "\feeds.xml")
             MessageBox.Show("Feeds Saved", "RSS Feeds Editor", MessageBoxButtons.OK)
+            txtChanged.Text = "no"
         Catch ex As Exception
             MessageBox.Show("Sorry,unable to save your feed settings" & Environment.NewLine & ex.Message)
         End Try
-        txtChanged.Text = "no"
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
