@@ -1,5 +1,6 @@
 using System;
 using System.Data;
+using System.Globalization;
 using System.IO;
 using System.Reflection;
 using System.Xml;
@@ -174,7 +175,7 @@ namespace Alriren.RssMaster {
             // A DateTime takes Format as a date pattern. Any other value is placed into a
             // composite format string, for example "[{0}]" turns "News" into "[News]".
             if (Format != null) {
-                if (Value is DateTime) Output = ((DateTime)Value).ToString(Format);
+                if (Value is DateTime) Output = ((DateTime)Value).ToString(Format, CultureInfo.InvariantCulture);
                 else Output = string.Format(Format, Output);
             }
             // The element is appended before its text is set. The returned node is the one
@@ -371,7 +372,7 @@ namespace Alriren.RssMaster {
                 // A PubDate set by the handler is formatted here as a string, so ItemPubDateFormat
                 // is then used as a composite format on that text rather than as a date pattern. A
                 // PubDate read from the column is the cell's ToString text.
-                string ItemPubDate = ItemProcessing.Item.PubDate != DateTime.MinValue ? ItemProcessing.Item.PubDate.ToString(DateFormatRFC822) : GetField(ItemPubDateField, DataItem, DataSource);
+                string ItemPubDate = ItemProcessing.Item.PubDate != DateTime.MinValue ? ItemProcessing.Item.PubDate.ToString(DateFormatRFC822, CultureInfo.InvariantCulture) : GetField(ItemPubDateField, DataItem, DataSource);
 
                 // All item values are strings at this point, so each Item*Format is applied
                 // through string.Format with {0} standing for the value.
@@ -424,6 +425,7 @@ namespace Alriren.RssMaster {
             XmlTextReader XsltSource = new XmlTextReader(GetType().Assembly.GetManifestResourceStream(ResourceName));
             XslTransform Transform = new XslTransform();
             Transform.Load(XsltSource);
+            XsltSource.Close();
             MemoryStream Output = new MemoryStream();
             // The transform output is written to memory and then reparsed, so the caller gets a
             // standalone document built from the stylesheet's result.

@@ -1,6 +1,8 @@
 using System;
 using System.Data;
+using System.Globalization;
 using System.Linq;
+using System.Threading;
 using System.Xml;
 using Xunit;
 
@@ -84,6 +86,23 @@ namespace Alriren.RssMaster.Tests
             Assert.Equal("http://x/src", item["source"].GetAttribute("url"));
             Assert.Equal("Src", item["source"].InnerText);
             Assert.Equal("http://x/d", item["category"].GetAttribute("domain"));
+        }
+
+        [Fact]
+        public void DatesAreWrittenInEnglishWhateverTheCulture()
+        {
+            var culture = Thread.CurrentThread.CurrentCulture;
+            Thread.CurrentThread.CurrentCulture = new CultureInfo("fr-FR");
+            try
+            {
+                var channel = Full().Generate().SelectSingleNode("rss/channel");
+                foreach (var date in new[] { channel["pubDate"], channel["lastBuildDate"], channel["item"]["pubDate"] })
+                    Assert.StartsWith("Tue, 02 Jan 2024 03:04:05 ", date.InnerText);
+            }
+            finally
+            {
+                Thread.CurrentThread.CurrentCulture = culture;
+            }
         }
 
         [Fact]
