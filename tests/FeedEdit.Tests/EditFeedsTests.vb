@@ -84,21 +84,22 @@ Public Class EditFeedsTests
 
     <Fact>
     Public Sub WithoutMenuYesCopiesTheDefaultList()
+        Dim form As New EditFeeds
         Using dialogs As New Dialogs(Dialogs.Reply(DialogResult.Yes))
-            Dim form As New EditFeeds
             form.Show()
             Assert.Equal(2, List(form).Items.Count)
             Assert.Equal(File.ReadAllText(Path.Combine(Folder, "defmenu.xml")), File.ReadAllText(Menu))
             Assert.Equal({"You have no feeds selected at the moment, would you like to create a default list?"}, dialogs.Texts)
-            Dim other = Path.Combine(Directory.CreateDirectory(Path.Combine(Folder, "other")).FullName, "menu.xml")
-            Find(Of TextBox)(form, "txtPath").Text = other
-            List(form).Items(0).Selected = True
-            Using more As New Dialogs(Dialogs.Reply(DialogResult.No), Dialogs.Reply(DialogResult.Yes))
-                Click(form, "cmdDelete")
-            End Using
-            Assert.Equal(2, List(form).Items.Count)
-            Assert.Equal(File.ReadAllText(Path.Combine(Folder, "defmenu.xml")), File.ReadAllText(other))
         End Using
+        ' With the path set to another folder that has no menu, the default list is copied there.
+        Dim other = Path.Combine(Directory.CreateDirectory(Path.Combine(Folder, "other")).FullName, "menu.xml")
+        Find(Of TextBox)(form, "txtPath").Text = other
+        List(form).Items(0).Selected = True
+        Using dialogs As New Dialogs(Dialogs.Reply(DialogResult.No), Dialogs.Reply(DialogResult.Yes))
+            Click(form, "cmdDelete")
+        End Using
+        Assert.Equal(2, List(form).Items.Count)
+        Assert.Equal(File.ReadAllText(Path.Combine(Folder, "defmenu.xml")), File.ReadAllText(other))
     End Sub
 
     <Fact>
