@@ -156,8 +156,8 @@ namespace Rss.Tests
             var feed = Feed(Item(1));
             var file = Path.Combine(Site.Folder, Path.GetFileName(feed));
             var text = File.ReadAllText(file);
-            var fetcher = new RSSFethcerFeed(feed, 2);
-            var timer = (System.Timers.Timer)typeof(RSSFethcerFeed).GetField("_timer", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(fetcher);
+            var fetcher = new RSSFetcherFeed(feed, 2);
+            var timer = (System.Timers.Timer)typeof(RSSFetcherFeed).GetField("_timer", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(fetcher);
             try
             {
                 File.Delete(file);

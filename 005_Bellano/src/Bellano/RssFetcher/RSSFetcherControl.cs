@@ -10,7 +10,7 @@ namespace Bellano.RssFetcher
     {
         private bool _in_design_mode = false;
         private HttpApplicationState _application = null;
-        private RSSFethcerFeed _rss_fetch = null;
+        private RSSFetcherFeed _rss_fetch = null;
         private double _rss_fetch_interval = 1f;
 
         private ITemplate headerTemplate = null;
@@ -150,9 +150,9 @@ namespace Bellano.RssFetcher
             set
             {
                 if (this._application != null)
-                    if (this._application["rss_reed_" + RssUrl] != null)
+                    if (this._application["rss_feed_" + RssUrl] != null)
                     {
-                        this._application.Remove("rss_reed_" + RssUrl);
+                        this._application.Remove("rss_feed_" + RssUrl);
                     }
                 this._rss_url = value;
             }
@@ -171,9 +171,9 @@ namespace Bellano.RssFetcher
             set
             {
                 if (this._application != null)
-                    if (this._application["rss_reed_" + RssUrl] != null)
+                    if (this._application["rss_feed_" + RssUrl] != null)
                     {
-                        this._application.Remove("rss_reed_" + RssUrl);
+                        this._application.Remove("rss_feed_" + RssUrl);
                     }
                 this._rss_fetch_interval = value;
             }
@@ -181,14 +181,14 @@ namespace Bellano.RssFetcher
 
         protected override void CreateChildControls()
         {
-            if (this._application["rss_reed_" + this.RssUrl] == null)
+            if (this._application["rss_feed_" + this.RssUrl] == null)
             {
-                this._rss_fetch = new RSSFethcerFeed(this.RssUrl, this.RssFetchInterval);
-                this._application["rss_reed_" + this.RssUrl] = this._rss_fetch;
+                this._rss_fetch = new RSSFetcherFeed(this.RssUrl, this.RssFetchInterval);
+                this._application["rss_feed_" + this.RssUrl] = this._rss_fetch;
             }
             else
             {
-                this._rss_fetch = (RSSFethcerFeed)this._application["rss_reed_" + this.RssUrl];
+                this._rss_fetch = (RSSFetcherFeed)this._application["rss_feed_" + this.RssUrl];
             }
             this._feed_struct = this._rss_fetch.RssFeed;
             if (this.HeaderTemplate != null)

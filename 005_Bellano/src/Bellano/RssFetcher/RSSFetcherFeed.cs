@@ -25,12 +25,12 @@ namespace Bellano.RssFetcher
         public string tag;
     }
 
-    public class RSSFethcerFeed
+    public class RSSFetcherFeed
     {
         private System.Timers.Timer _timer = null;
         private string _rss_url = null;
         private RssFeedStruct _rss_feed;
-        public RSSFethcerFeed(string rss_url, double fetch_interval_in_minutes)
+        public RSSFetcherFeed(string rss_url, double fetch_interval_in_minutes)
         {
             if (rss_url != null)
             {
@@ -79,17 +79,15 @@ namespace Bellano.RssFetcher
                 XmlNode channel = xdoc.SelectSingleNode("*/*[name()='channel']");
                 this._rss_feed.title = channel.SelectSingleNode("*[name()='title']").InnerText;
                 this._rss_feed.link = channel.SelectSingleNode("*[name()='link']").InnerText;
-                string desc = channel.SelectSingleNode("*[name()='description']").InnerText;
-
-                this._rss_feed.description = HttpUtility.HtmlEncode(desc);
+                this._rss_feed.description = HttpUtility.HtmlEncode(channel.SelectSingleNode("*[name()='description']").InnerText);
                 this._rss_feed.last_fetch = System.DateTime.Now;
                 this._rss_feed.items = new System.Collections.ArrayList() ;
                 XmlNodeList items = xdoc.SelectNodes("//*[name()='item']");
-                long b = 0;
+                long item_count = 0;
                 foreach (XmlNode item in items)
                 {
-                    long i = 3;
-                    if (b < i)
+                    long max_items = 3;
+                    if (item_count < max_items)
                     {
                         RssItemStruct item_struct = new RssItemStruct();
                         try
@@ -120,11 +118,10 @@ namespace Bellano.RssFetcher
                         }
 
                         string desc_plain = item.SelectSingleNode("*[name()='description']")?.InnerText ?? "";
-                        string desc_tempa = HttpUtility.HtmlEncode(desc_plain);
+                        string desc_html = HttpUtility.HtmlEncode(desc_plain);
                         try
                         {
-                            string pubdate = item.SelectSingleNode("*[name()='pubDate']").InnerText;
-                            item_struct.pubdate = pubdate;
+                            item_struct.pubdate = item.SelectSingleNode("*[name()='pubDate']").InnerText;
                         }
                         catch
                         {
@@ -132,32 +129,31 @@ namespace Bellano.RssFetcher
                         }
                         try
                         {
-                            string tag = item.SelectSingleNode("*[name()='category']").InnerText;
-                            item_struct.tag = tag;
+                            item_struct.tag = item.SelectSingleNode("*[name()='category']").InnerText;
                         }
                         catch
                         {
                             item_struct.tag = "Unknown";
                         }
 
-                        if (desc_tempa.Length > 2000)
+                        if (desc_html.Length > 2000)
                         {
-                            string s1 = "<Span MCFocusable='true'  tabindex=0>BIG:" + desc_tempa.Substring(0, 1000) + "</span>" + "<Span  MCFocusable='true' tabindex=0>";
+                            string s1 = "<Span MCFocusable='true'  tabindex=0>BIG:" + desc_html.Substring(0, 1000) + "</span>" + "<Span  MCFocusable='true' tabindex=0>";
 
 
-                            string s2 = desc_tempa.Substring(1000) + "</span>";
-                            desc_tempa = s1 + s2;
+                            string s2 = desc_html.Substring(1000) + "</span>";
+                            desc_html = s1 + s2;
 
                         }
 
                         desc_plain = System.Text.RegularExpressions.Regex.Replace(desc_plain, "<[^>]*>", "");
                         string more = "<BR><span class='button1' id='viewitem.aspx?item="+ EncodeAttribute(HttpUtility.UrlEncode(item_struct.link.Replace("#", "["))) + "&feed="+ EncodeAttribute(HttpUtility.UrlEncode(_rss_url)) + "' MCFocusable='true'  tabindex=0>Read</span><BR>";
-                        item_struct.description = more + desc_tempa;
+                        item_struct.description = more + desc_html;
 
 
                         item_struct.PlainDesc =  HttpUtility.UrlEncode(item_struct.link.Replace("#", "[")) + "&feed=" + HttpUtility.UrlEncode(_rss_url);
                         _rss_feed.items.Add(item_struct);
-                        b = b + 1;
+                        item_count = item_count + 1;
                     }
 
                 }
