@@ -7,7 +7,6 @@ namespace Rss {
     using System.Web.UI.HtmlControls;
     using System.Web.UI.WebControls;
     using Bellano.RssFetcher;
-    using Microsoft.VisualBasic.CompilerServices;
 
     /// <summary>
     ///Summary description for RSS
@@ -42,11 +41,8 @@ namespace Rss {
                     RssFetcherControl1.RssFetchInterval = 2;
                 }
             }
-            catch (Exception thex) {
-                ProjectData.SetProjectError(thex);
-                Exception ex = thex;
+            catch (Exception) {
                 Response.Redirect(("error.aspx?msg=" + HttpUtility.UrlEncode(("There is a error with the sites RSS feed:" + (URL + (Environment.NewLine + "Please press Back"))))));
-                ProjectData.ClearProjectError();
             }
         }
 

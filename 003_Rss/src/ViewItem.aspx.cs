@@ -10,7 +10,6 @@ namespace Rss {
     using System.Web.UI.WebControls.WebParts;
     using System.Web.UI.HtmlControls;
     using Microsoft.VisualBasic;
-    using Microsoft.VisualBasic.CompilerServices;
 
     public class ViewItem : System.Web.UI.Page {
 
@@ -87,22 +86,22 @@ namespace Rss {
             string item = Request.QueryString["item"];
             item = item.Replace("[", "#");
             if ((item.IndexOf("rsspage.aspx?") > 0)) {
-                string x = Strings.Mid(item, (item.IndexOf("rsspage.aspx?") + 14));
-                Response.Redirect(("rsspage.aspx?" + x));
+                string query = Strings.Mid(item, (item.IndexOf("rsspage.aspx?") + 14));
+                Response.Redirect(("rsspage.aspx?" + query));
             }
             else {
                 if (((new Uri(feed).Scheme != Uri.UriSchemeHttp) && (new Uri(feed).Scheme != Uri.UriSchemeHttps))) {
                     throw new ArgumentException(("Only http and https feeds can be read: " + feed));
                 }
-                System.Xml.XmlDocument x = new System.Xml.XmlDocument();
-                x.XmlResolver = null;
-                x.Load(feed);
-                System.Xml.XmlElement rss = ((System.Xml.XmlElement)(x.SelectSingleNode("rss")));
+                System.Xml.XmlDocument doc = new System.Xml.XmlDocument();
+                doc.XmlResolver = null;
+                doc.Load(feed);
+                System.Xml.XmlElement rss = ((System.Xml.XmlElement)(doc.SelectSingleNode("rss")));
                 string linkLiteral = (item.IndexOf("'") < 0) ? ("'" + item + "'") : ("concat('" + item.Replace("'", "',\"'\",'") + "')");
-                System.Xml.XmlElement n = ((System.Xml.XmlElement)(rss.FirstChild.SelectSingleNode(("item[link=" + (linkLiteral + "]")))));
+                System.Xml.XmlElement itemNode = ((System.Xml.XmlElement)(rss.FirstChild.SelectSingleNode(("item[link=" + (linkLiteral + "]")))));
                 System.Collections.IEnumerator children = null;
                 try {
-                    for (children = n.GetEnumerator(); children.MoveNext(); ) {
+                    for (children = itemNode.GetEnumerator(); children.MoveNext(); ) {
                         System.Xml.XmlNode child;
                         child = ((System.Xml.XmlNode)(children.Current));
                         if ((Strings.StrComp(child.Name, "content:encoded", CompareMethod.Binary) == 0)) {
@@ -117,35 +116,34 @@ namespace Rss {
                     }
                 }
                 if ((Strings.StrComp(lOutput.Text, "", CompareMethod.Binary) == 0)) {
-                    lOutput.Text = HttpUtility.HtmlEncode(n.SelectSingleNode("description")?.InnerText);
+                    lOutput.Text = HttpUtility.HtmlEncode(itemNode.SelectSingleNode("description")?.InnerText);
                 }
-                lTitle.Text = HttpUtility.HtmlEncode(n.SelectSingleNode("title").InnerText);
+                lTitle.Text = HttpUtility.HtmlEncode(itemNode.SelectSingleNode("title").InnerText);
                 ltButton.Text = (("<BR><span class=button1 id=\"" + (HttpUtility.HtmlAttributeEncode(item) + "\" MCFocusable=\'true\'>View Page in IE</span>")));
                 try {
-                    string ext = Strings.Mid(n.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml, (Strings.Len(n.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml) - 3));
-                    string j = ext;
-                    string enclosureUrl = HttpUtility.HtmlAttributeEncode(n.SelectSingleNode("enclosure").Attributes.Item(0).Value);
-                    if ((Strings.StrComp(j, ".mp3", CompareMethod.Binary) == 0)) {
+                    string ext = Strings.Mid(itemNode.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml, (Strings.Len(itemNode.SelectSingleNode("enclosure").Attributes.Item(0).InnerXml) - 3));
+                    string enclosureUrl = HttpUtility.HtmlAttributeEncode(itemNode.SelectSingleNode("enclosure").Attributes.Item(0).Value);
+                    if ((Strings.StrComp(ext, ".mp3", CompareMethod.Binary) == 0)) {
                         lbButton2.Text = ("<BR><span class=button1 id=\"AUD" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Podcast</span>"));
                     }
                     else {
-                        if ((Strings.StrComp(j, ".wma", CompareMethod.Binary) == 0)) {
+                        if ((Strings.StrComp(ext, ".wma", CompareMethod.Binary) == 0)) {
                             lbButton2.Text = ("<BR><span class=button1 id=\"AUD" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Podcast</span>"));
                         }
                         else {
-                            if ((Strings.StrComp(j, ".MP3", CompareMethod.Binary) == 0)) {
+                            if ((Strings.StrComp(ext, ".MP3", CompareMethod.Binary) == 0)) {
                                 lbButton2.Text = ("<BR><span class=button1 id=\"AUD" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Podcast</span>"));
                             }
                             else {
-                                if ((Strings.StrComp(j, ".WMA", CompareMethod.Binary) == 0)) {
+                                if ((Strings.StrComp(ext, ".WMA", CompareMethod.Binary) == 0)) {
                                     lbButton2.Text = ("<BR><span class=button1 id=\"AUD" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Podcast</span>"));
                                 }
                                 else {
-                                    if ((Strings.StrComp(j, ".WMV", CompareMethod.Binary) == 0)) {
+                                    if ((Strings.StrComp(ext, ".WMV", CompareMethod.Binary) == 0)) {
                                         lbButton2.Text = ("<BR><span class=button1 id=\"VID" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Video</span>"));
                                     }
                                     else {
-                                        if ((Strings.StrComp(j, ".wmv", CompareMethod.Binary) == 0)) {
+                                        if ((Strings.StrComp(ext, ".wmv", CompareMethod.Binary) == 0)) {
                                             lbButton2.Text = ("<BR><span class=button1 id=\"VID" + (enclosureUrl + "\" MCFocusable=\'true\'>Play Video</span>"));
                                         }
                                         else {
@@ -157,10 +155,8 @@ namespace Rss {
                         }
                     }
                 }
-                catch (Exception ex) {
-                    ProjectData.SetProjectError(ex);
+                catch (Exception) {
                     //continue pointless if no enclosure available
-                    ProjectData.ClearProjectError();
                 }
             }
         }

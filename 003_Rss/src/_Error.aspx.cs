@@ -44,7 +44,7 @@ namespace Rss {
             // the resulting exception selects the fallback text.
             try {
                 // Only the exception message is shown, HTML-encoded, never its stack trace.
-                lbldetail.Text = HttpUtility.HtmlEncode(Server.GetLastError().Message.ToString());
+                lbldetail.Text = HttpUtility.HtmlEncode(Server.GetLastError().Message);
             }
             catch {
                 lbldetail.Text = "Please press Back";

@@ -37,8 +37,7 @@ namespace Rss {
         }
         
         private void Page_Load(object sender, System.EventArgs e) {
-            string s = System.Configuration.ConfigurationSettings.AppSettings["UserRSS"];
-            rss1.FillPage(s);
+            rss1.FillPage(System.Configuration.ConfigurationSettings.AppSettings["UserRSS"]);
         }
         
         #region Web Form Designer generated code

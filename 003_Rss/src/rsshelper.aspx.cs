@@ -18,8 +18,7 @@ namespace Rss {
         }
         
         private void Page_Load(object sender, System.EventArgs e) {
-            string s = Request.QueryString["pagetitle"];
-            Response.Write(HttpUtility.HtmlEncode(s));
+            Response.Write(HttpUtility.HtmlEncode(Request.QueryString["pagetitle"]));
             System.Xml.XmlNode treenode;
             System.Xml.XmlDocument myXmlDocument = new System.Xml.XmlDocument();
             myXmlDocument.Load((Server.MapPath("") + "\\feeds.xml"));

@@ -8,7 +8,6 @@ namespace Rss {
     using System.Web.UI.WebControls;
     using System.Web.UI.WebControls.WebParts;
     using Microsoft.VisualBasic;
-    using Microsoft.VisualBasic.CompilerServices;
 
     public class _rsspage : System.Web.UI.Page {
 
@@ -61,11 +60,8 @@ namespace Rss {
                 try {
                     rss1.FillPage(feed);
                 }
-                catch (Exception thex) {
-                    ProjectData.SetProjectError(thex);
-                    Exception ex = thex;
+                catch (Exception) {
                     Response.Redirect("error.aspx?msg=Sorry there is an error in the pages XML feed, please press back");
-                    ProjectData.ClearProjectError();
                 }
             }
         }
