@@ -16,7 +16,7 @@ Public Class RSScreater
     ''' </summary>
     Function CreateNew(ByVal path As String, ByVal Server As String) As Xml.XmlDocument
         'declare neccary variables
-        Dim node_Com, node_link, node_desc, node_lang As XmlElement
+        Dim node_channel, node_link, node_desc, node_lang As XmlElement
         Dim root As XmlElement
         Dim title As XmlElement
         Dim Attv As XmlAttribute
@@ -28,7 +28,7 @@ Public Class RSScreater
         root.Attributes.Append(Attv)
 
         'create the channel element
-        node_Com = xmldoc.CreateElement("channel")
+        node_channel = xmldoc.CreateElement("channel")
 
         'create neccary elements for the channel
         title = xmldoc.CreateElement("title")
@@ -42,10 +42,10 @@ Public Class RSScreater
         node_desc.InnerText = "Main list of RSS feeds for My RSS Reader"
 
         'attached them to the channel
-        node_Com.AppendChild(title)
-        node_Com.AppendChild(node_link)
-        node_Com.AppendChild(node_desc)
-        node_Com.AppendChild(node_lang)
+        node_channel.AppendChild(title)
+        node_channel.AppendChild(node_link)
+        node_channel.AppendChild(node_desc)
+        node_channel.AppendChild(node_lang)
 
         'DEMO, Main Listing first feed
         Dim item1 As XmlElement
@@ -53,16 +53,16 @@ Public Class RSScreater
         ' query value.
         item1 = CreateFeedElement _
             ("The Windows Media Center Show", "http://" & Server & "/rss/rsspage.aspx?feed=http://podcast.example/feed/SyndicationService.asmx/GetRss", "Sample Windows Media Center Podcast Feed", "Blog")
-        node_Com.AppendChild(item1)
+        node_channel.AppendChild(item1)
 
         'DEMO, Main Listing second feed
         Dim item2 As XmlElement
         item2 = CreateFeedElement _
             ("Sample Blog", "http://" & Server & "/rss/rsspage.aspx?feed=http://spaces.msn.com/members/sampleuser/feed.rss", "Sample Geek and Windows Media Center Blog", "blog")
-        node_Com.AppendChild(item2)
+        node_channel.AppendChild(item2)
 
         'attaching into place
-        root.AppendChild(node_Com)
+        root.AppendChild(node_channel)
         xmldoc.AppendChild(root)
 
         'save the xml
@@ -151,11 +151,11 @@ Public Class RSScreater
         For Each listfeed In listfeeds
             listtitle = listfeed.SelectSingleNode("title")
             If listtitle.InnerText = Title Then 'found a match
-                Dim previous As XmlNode
-                previous = listfeed.NextSibling
+                Dim nextnode As XmlNode
+                nextnode = listfeed.NextSibling
                 ' The last item stays last, and False is returned.
-                If previous Is Nothing OrElse previous.Name <> "item" Then Exit For
-                feedroot.InsertAfter(listfeed, previous) 'move down a node
+                If nextnode Is Nothing OrElse nextnode.Name <> "item" Then Exit For
+                feedroot.InsertAfter(listfeed, nextnode) 'move down a node
                 done = True
                 Exit For 'were done here and clean up time
             End If

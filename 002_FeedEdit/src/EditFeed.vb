@@ -18,8 +18,8 @@ Partial Public Class EditFeed
         Me.Close()
     End Sub
     Private Sub SaveFeed()
-        Dim x As New RSScreater
-        x.AppendNewFeed(txtTitle.Text, txtLink.Text, txtdesc.Text, lblpath.Text, lblServer.Text, txtCat.Text)
+        Dim objrss As New RSScreater
+        objrss.AppendNewFeed(txtTitle.Text, txtLink.Text, txtdesc.Text, lblpath.Text, lblServer.Text, txtCat.Text)
     End Sub
     Public Sub NewFeed(ByVal server As String, ByVal path As String)
         lblServer.Text = server
@@ -34,8 +34,8 @@ Partial Public Class EditFeed
         XML.XmlResolver = Nothing
         Try
             XML.Load(txtLink.Text)
-        Catch A As Exception
-            MessageBox.Show("Unable to download information for your link" & Environment.NewLine & A.Message, "RSS Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Catch ex As Exception
+            MessageBox.Show("Unable to download information for your link" & Environment.NewLine & ex.Message, "RSS Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End Try
         Try
@@ -49,8 +49,8 @@ Partial Public Class EditFeed
             ' still keeps its new title.
             Me.txtTitle.Text = RSStitle.InnerText
             Me.txtdesc.Text = description.InnerText
-        Catch A As Exception
-            MessageBox.Show("Unable to get the details for this feed" & Environment.NewLine & A.Message, "mNewsCenter Feed Edit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Catch ex As Exception
+            MessageBox.Show("Unable to get the details for this feed" & Environment.NewLine & ex.Message, "mNewsCenter Feed Edit", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 

@@ -56,32 +56,32 @@ Public Class EditFeeds
 
             End If
         End Try
-        Dim settingsnode As Xml.XmlNode
-        Dim channelltitle As Xml.XmlElement 'get title node ("RSS/channel/item/title")
+        Dim channelnode As Xml.XmlNode
+        Dim itemtitle As Xml.XmlElement 'get title node ("RSS/channel/item/title")
         'Added Categorys v1.0.2042
         Dim category As Xml.XmlElement 'get category node ("RSS/channel/item/category")
-        Dim channelldescription As Xml.XmlElement 'get descriptoin node ("RSS/channel/item/description")
-        Dim channelllink As Xml.XmlElement 'get link node ("RSS/channel/item/link")
+        Dim itemdescription As Xml.XmlElement 'get descriptoin node ("RSS/channel/item/description")
+        Dim itemlink As Xml.XmlElement 'get link node ("RSS/channel/item/link")
         Dim nodeitem As Xml.XmlNode
-        settingsnode = xmlDoc.SelectSingleNode("RSS/channel")
-        xmlNodeList = settingsnode.SelectNodes("item")
+        channelnode = xmlDoc.SelectSingleNode("RSS/channel")
+        xmlNodeList = channelnode.SelectNodes("item")
         ' cycle through items and add each to the listview
         For Each nodeitem In xmlNodeList
             Dim lv As New ListViewItem
-            channelltitle = nodeitem.SelectSingleNode("title")
-            channelllink = nodeitem.SelectSingleNode("link")
-            channelldescription = nodeitem.SelectSingleNode("description")
+            itemtitle = nodeitem.SelectSingleNode("title")
+            itemlink = nodeitem.SelectSingleNode("link")
+            itemdescription = nodeitem.SelectSingleNode("description")
             category = nodeitem.SelectSingleNode("category")
-            lv.Text = channelltitle.InnerText ' Title
+            lv.Text = itemtitle.InnerText ' Title
             ' SubItems(0) is the item text itself, so the subitems run Title, Description,
             ' Link, Category. EditFeed reads them by these indexes, so the order must match
             ' the designer columns.
-            lv.SubItems(0).Text = channelltitle.InnerText
-            lv.SubItems.Add(channelldescription.InnerText) ' description
+            lv.SubItems(0).Text = itemtitle.InnerText
+            lv.SubItems.Add(itemdescription.InnerText) ' description
             Dim begin As Long
-            begin = channelllink.InnerText.IndexOf("feed=")
+            begin = itemlink.InnerText.IndexOf("feed=")
             Dim url As String
-            url = channelllink.InnerText.Substring(begin + 5)
+            url = itemlink.InnerText.Substring(begin + 5)
             lv.SubItems.Add(url) ' link
             ' An item without a category node yields Nothing here, and the InnerText call
             ' throws, so "No Category" is shown instead.
