@@ -14,13 +14,13 @@ namespace Rss.Tests
     public class Site : IDisposable
     {
         public static readonly string Root = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", ".."));
-        public static readonly string Folder = Path.Combine(Root, "003_Rss", "src");
+        public static readonly string Folder = Path.Combine(Root, "Rss", "src");
         public const string Url = "http://localhost:39990/rss/";
         static readonly string Run = Path.Combine(Environment.GetEnvironmentVariable("TMPDIR") ?? "/tmp", "rss-site");
 
         public Site()
         {
-            var start = new ProcessStartInfo("mono", Path.Combine(Root, "004_StartServer", "src", "bin", "Debug", "net48", "StartServer.exe"))
+            var start = new ProcessStartInfo("mono", Path.Combine(Root, "StartServer", "src", "bin", "Debug", "net48", "StartServer.exe"))
             {
                 UseShellExecute = false,
                 WorkingDirectory = Folder
